@@ -1,0 +1,49 @@
+Partial Class Fmain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents ListSong As System.Windows.Forms.ListBox
+    Public WithEvents cmdpre As System.Windows.Forms.Button
+    Public WithEvents cmdnext As System.Windows.Forms.Button
+    Public WithEvents cmdnew As System.Windows.Forms.Button
+    Public WithEvents cmddel As System.Windows.Forms.Button
+    Friend WithEvents TMoveAdd As System.Windows.Forms.Timer
+    Friend WithEvents OpenPic As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents T1000 As System.Windows.Forms.Timer
+    Friend WithEvents ImageMovie As System.Windows.Forms.ImageList
+    Friend WithEvents Pwmp As System.Windows.Forms.Panel
+    Friend WithEvents PplayProgressBox As System.Windows.Forms.Panel
+    Friend WithEvents PplayProgressColor As System.Windows.Forms.PictureBox
+    Friend WithEvents PplayProgressColorBak As System.Windows.Forms.PictureBox
+    Friend WithEvents PplayProgress As System.Windows.Forms.PictureBox
+    Friend WithEvents PVolumeBox As System.Windows.Forms.Panel
+    Friend WithEvents PVolumeColor As System.Windows.Forms.PictureBox
+    Friend WithEvents PVolumeColorBak As System.Windows.Forms.PictureBox
+    Friend WithEvents PVolumeProgress As System.Windows.Forms.PictureBox
+    Friend WithEvents ImagePlay As System.Windows.Forms.PictureBox
+    Public WithEvents Labeltimer As System.Windows.Forms.Label
+    Friend WithEvents PPreNextBox As System.Windows.Forms.Panel
+    Public WithEvents LbAlltime As System.Windows.Forms.Label
+    Public WithEvents Labelplaying As System.Windows.Forms.Label
+    Public WithEvents Lbmovetime As System.Windows.Forms.Label
+    Public WithEvents Lbsongname As System.Windows.Forms.Label
+    Friend WithEvents PanRightBox As System.Windows.Forms.Panel
+    Friend WithEvents PanList As System.Windows.Forms.Panel
+    Friend WithEvents PanButtom As System.Windows.Forms.Panel
+    Friend WithEvents TSecondCtrls As System.Windows.Forms.ToolStrip
+    Friend WithEvents ToolSecondShowFull As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents 全屏显示ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 扩展显示ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 窗口模式ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripButton5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents Tloption As System.Windows.Forms.ToolStripDropDownButton
+    Friend WithEvents THelp说明 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents THelp关于 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents THelp网站 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Picbk As System.Windows.Forms.PictureBox
+    Friend WithEvents PCtrlS As System.Windows.Forms.Panel
+    Friend WithEvents MainMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents MFull As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TimerVolume As System.Windows.Forms.Timer
+    Friend WithEvents TAvi As System.Windows.Forms.Timer
+    Friend WithEvents PanpicDo As System.Windows.Forms.Panel
+End Class

@@ -1,0 +1,51 @@
+Partial Class Fmain
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Tbuttom As System.Windows.Forms.ToolStrip
+    Friend WithEvents TpicLeft As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TBkFile As System.Windows.Forms.ToolStripButton
+    Friend WithEvents TpicRight As System.Windows.Forms.ToolStripButton
+    Friend WithEvents PanTime As System.Windows.Forms.Panel
+    Friend WithEvents TPic As System.Windows.Forms.Timer
+    Friend WithEvents ImageStop As System.Windows.Forms.PictureBox
+    Friend WithEvents ImageVolume As System.Windows.Forms.PictureBox
+    Friend WithEvents ImageRight As System.Windows.Forms.PictureBox
+    Friend WithEvents ImageLeft As System.Windows.Forms.PictureBox
+    Friend WithEvents TplayProgress As System.Windows.Forms.Timer
+    Friend WithEvents PanConctrls As System.Windows.Forms.Panel
+    Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
+    Friend WithEvents RdOne As System.Windows.Forms.RadioButton
+    Friend WithEvents RdAll As System.Windows.Forms.RadioButton
+    Friend WithEvents RdAllcyc As System.Windows.Forms.RadioButton
+    Friend WithEvents RdOneCyc As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupEnd As System.Windows.Forms.GroupBox
+    Friend WithEvents PicBkFile As System.Windows.Forms.PictureBox
+    Friend WithEvents RdtoFile As System.Windows.Forms.RadioButton
+    Friend WithEvents RdBlack As System.Windows.Forms.RadioButton
+    Friend WithEvents Rdstay As System.Windows.Forms.RadioButton
+    Friend WithEvents GroupBox2 As System.Windows.Forms.GroupBox
+    Friend WithEvents Cb照片样式 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label5 As System.Windows.Forms.Label
+    Friend WithEvents Cb照片停留时间 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label6 As System.Windows.Forms.Label
+    Friend WithEvents GroupBox3 As System.Windows.Forms.GroupBox
+    Friend WithEvents Cb切换效果 As System.Windows.Forms.ComboBox
+    Friend WithEvents Cb切换速度 As System.Windows.Forms.ComboBox
+    Friend WithEvents Label4 As System.Windows.Forms.Label
+    Friend WithEvents Label1 As System.Windows.Forms.Label
+    Friend WithEvents PicbkfileBox As System.Windows.Forms.PictureBox
+    Friend WithEvents TBkimage As System.Windows.Forms.Timer
+    Friend WithEvents Panel2 As System.Windows.Forms.Panel
+    Friend WithEvents BtSl As System.Windows.Forms.Button
+    Friend WithEvents Pplay As System.Windows.Forms.PictureBox
+    Friend WithEvents VSListSong As System.Windows.Forms.VScrollBar
+    Friend WithEvents TSongListMove As System.Windows.Forms.Timer
+    Friend WithEvents TPause As System.Windows.Forms.Timer
+    Friend WithEvents TReSize As System.Windows.Forms.Timer
+    Friend WithEvents MenuSL As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents TListOpen As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TListNew As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TListClean As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TListRename As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TListDel As System.Windows.Forms.ToolStripMenuItem
+End Class
