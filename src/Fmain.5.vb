@@ -157,7 +157,7 @@ Partial Public Class Fmain
         OpenPic.FilterIndex = 1
         OpenPic.Filter = "视频·图片|" & ExMovieString & ExPicString
         If My.Computer.FileSystem.FileExists(My.Settings.BkFile) Then
-            OpenPic.InitialDirectory = Left(My.Settings.BkFile, InStrRev(My.Settings.BkFile, "\") - 1)
+            OpenPic.InitialDirectory = Strings.Left(My.Settings.BkFile, InStrRev(My.Settings.BkFile, "\") - 1)
             OpenPic.FileName = My.Settings.BkFile
         Else
             OpenPic.FileName = ""
@@ -170,7 +170,7 @@ Partial Public Class Fmain
             ' starting folder.
             Do While ipos >= 2
                 If Mid(OpenPic.FileName, ipos, 1) = "\" Then
-                    OpenPic.InitialDirectory = Left(OpenPic.FileName, ipos - 1)
+                    OpenPic.InitialDirectory = Strings.Left(OpenPic.FileName, ipos - 1)
                     Exit Do
                 End If
                 ipos -= 1

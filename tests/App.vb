@@ -1,0 +1,110 @@
+Imports System.Reflection
+Imports System.Threading
+
+<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+
+''' <summary>
+''' Starts the program once through its own start (My.Application) on a UI thread of its own, and
+''' runs test steps there. Message and input boxes that a step opens are answered and their texts
+''' kept in Said.
+''' </summary>
+Public Module App
+    Public Main As Fmain
+    Public Said As New List(Of String)
+    Public Answer As String = ""
+
+    Public Sub Start()
+        If Main IsNot Nothing Then Exit Sub
+        Dim t As New Thread(Sub() nordanix.My.MyProject.Application.Run(New String() {}))
+        t.SetApartmentState(ApartmentState.STA)
+        t.IsBackground = True
+        t.Start()
+        Dim until As Date = Date.Now.AddSeconds(30)
+        Do While Main Is Nothing And Date.Now < until
+            Thread.Sleep(100)
+            If Application.OpenForms.Count > 0 Then Main = TryCast(Application.OpenForms(0), Fmain)
+        Loop
+        Do While Not Main.IsHandleCreated
+            Thread.Sleep(100)
+        Loop
+    End Sub
+
+    ''' <summary>Runs a step on the UI thread and waits for it, answering any box it opens.</summary>
+    Public Sub Ui(ByVal stepCode As Action)
+        Start()
+        Dim r As IAsyncResult = Main.BeginInvoke(stepCode)
+        Dim until As Date = Date.Now.AddSeconds(30)
+        Do Until r.IsCompleted Or Date.Now > until
+            Thread.Sleep(50)
+            For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                Dim box As Form = f
+                If box.Modal AndAlso box.GetType.Assembly IsNot GetType(Fmain).Assembly Then
+                    Main.BeginInvoke(Sub() AnswerBox(box))
+                    Thread.Sleep(200)
+                End If
+            Next
+        Loop
+        Main.EndInvoke(r)
+    End Sub
+
+    Private Sub AnswerBox(ByVal box As Form)
+        If box.IsDisposed Then Exit Sub
+        Dim texts As New List(Of String)
+        Dim edit As TextBox = Nothing
+        Dim ok As IButtonControl = box.AcceptButton
+        For Each c As Control In All(box)
+            If TypeOf c Is TextBox Then edit = c Else If c.Text <> "" Then texts.Add(c.Text)
+        Next
+        Said.Add(String.Join(" ", texts))
+        If edit IsNot Nothing Then edit.Text = Answer
+        If ok IsNot Nothing Then ok.PerformClick() Else box.Close()
+    End Sub
+
+    Private Iterator Function All(ByVal c As Control) As IEnumerable(Of Control)
+        For Each k As Control In c.Controls
+            Yield k
+            For Each j As Control In All(k)
+                Yield j
+            Next
+        Next
+    End Function
+
+    ''' <summary>Raises a control's event as a user would, through its protected On... method.</summary>
+    Public Sub Raise(ByVal target As Object, ByVal onEvent As String, ByVal e As EventArgs)
+        target.GetType.GetMethod(onEvent, BindingFlags.NonPublic Or BindingFlags.Instance, Nothing, New Type() {e.GetType}, Nothing).Invoke(target, New Object() {e})
+    End Sub
+
+    Public Function Drop(ByVal ParamArray files() As String) As DragEventArgs
+        Return New DragEventArgs(New DataObject(DataFormats.FileDrop, files), 0, 0, 0, DragDropEffects.All, DragDropEffects.All)
+    End Function
+
+    ''' <summary>Waits on the test thread while the UI thread goes on (timers tick).</summary>
+    Public Sub Wait(ByVal ms As Integer)
+        Thread.Sleep(ms)
+    End Sub
+
+    ''' <summary>A WAV file of the given seconds of a tone, made here.</summary>
+    Public Function MakeWav(ByVal name As String, ByVal seconds As Double) As String
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath, name)
+        Dim rate As Integer = 8000, n As Integer = CInt(rate * seconds)
+        Using w As New BinaryWriter(File.Create(path))
+            w.Write("RIFF".ToCharArray) : w.Write(36 + n * 2) : w.Write("WAVEfmt ".ToCharArray)
+            w.Write(16) : w.Write(CShort(1)) : w.Write(CShort(1)) : w.Write(rate) : w.Write(rate * 2) : w.Write(CShort(2)) : w.Write(CShort(16))
+            w.Write("data".ToCharArray) : w.Write(n * 2)
+            For i As Integer = 0 To n - 1
+                w.Write(CShort(Math.Sin(i / 8.0) * 8000))
+            Next
+        End Using
+        Return path
+    End Function
+
+    ''' <summary>A PNG picture of the given size, made here.</summary>
+    Public Function MakePng(ByVal name As String, ByVal width As Integer, ByVal height As Integer) As String
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath, name)
+        Using b As New Bitmap(width, height)
+            b.SetPixel(0, 0, Color.Red)
+            b.Save(path, Imaging.ImageFormat.Png)
+        End Using
+        Return path
+    End Function
+End Module
