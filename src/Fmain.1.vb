@@ -1,6 +1,108 @@
 Partial Public Class Fmain
     Inherits System.Windows.Forms.Form
 
+    Private BDragX As Integer '拖动滑块时按下的位置
+
+#Region "启动"
+    ''' <summary>
+    ''' Fills the settings controls with Loaded False, so their handlers do not write back, reopens
+    ''' the last list, and starts TStart for the second step once the window is up.
+    ''' </summary>
+    Private Sub Fmain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Loaded = False
+        Cb切换效果.SelectedItem = My.Settings.cb切换效果
+        Cb照片样式.SelectedItem = My.Settings.cb照片样式
+        ' The settings hold Val of the items, such as 0.3 for "0.3秒".
+        For Each s As String In Cb切换速度.Items
+            If CSng(Val(s)) = My.Settings.cb切换速度 Then Cb切换速度.SelectedItem = s
+        Next
+        For Each s As String In Cb照片停留时间.Items
+            If CSng(Val(s)) = My.Settings.cb照片停留 Then Cb照片停留时间.SelectedItem = s
+        Next
+        For Each c As Control In GroupBox1.Controls
+            If TypeOf c Is RadioButton Then CType(c, RadioButton).Checked = (Val(c.Tag) = My.Settings.Cyc)
+        Next
+        For Each c As Control In GroupEnd.Controls
+            If TypeOf c Is RadioButton Then CType(c, RadioButton).Checked = (Val(c.Tag) = My.Settings.PlayEnd)
+        Next
+        CkOp.Checked = My.Settings.CkOp
+        TBex.Value = My.Settings.Tbex
+        PVolumeProgress.Left = My.Settings.Volume / 2
+        If My.Computer.FileSystem.FileExists(My.Settings.BkFileJpg) Then
+            PicbkfileBox.BackgroundImage = Ximage(Image.FromFile(My.Settings.BkFileJpg))
+            TBkFile.Image = Ximage(Image.FromFile(My.Settings.BkFileJpg))
+        End If
+        If Not My.Computer.FileSystem.DirectoryExists(Dirstr & "List") Then
+            My.Computer.FileSystem.CreateDirectory(Dirstr & "List")
+        End If
+        If My.Computer.FileSystem.FileExists(My.Settings.MovieFiles) Then OpenList(My.Settings.MovieFiles)
+        Me.AddOwnedForm(BF(0))
+        Me.AddOwnedForm(BF(1))
+        Picbk.AllowDrop = True
+        PicBkFile.AllowDrop = True
+        PicbkfileBox.AllowDrop = True
+        PanTime.Parent = PplayProgressBox
+        PanpicDo.Parent = PplayProgressBox
+        Pwmp.Visible = True
+        Loaded = True
+        TStart.Enabled = True
+    End Sub
+
+    ''' <summary>
+    ''' The start's second step, once the window is up: the first layout.
+    ''' </summary>
+    Private Sub TStart_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TStart.Tick
+        TStart.Enabled = False
+        TReSize_Tick(TReSize, Nothing)
+    End Sub
+
+    Private Sub Fmain_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize, Me.LocationChanged
+        TReSize.Enabled = True
+    End Sub
+
+    ''' <summary>
+    ''' The seek track runs from 0 to Pwmp.Width - 16 along the top of the play bar; the time and
+    ''' the picture buttons stand at its right.
+    ''' </summary>
+    Private Sub Pwmp_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Pwmp.Resize
+        PplayProgressColorBak.SetBounds(0, 4, Pwmp.Width, 3)
+        PplayProgressColor.SetBounds(0, 4, PplayProgress.Left + 4, 3)
+        PplayProgress.Top = 0
+        PplayProgress.Left = Math.Min(PplayProgress.Left, Pwmp.Width - 16)
+        PplayProgressColor.BringToFront()
+        PplayProgress.BringToFront()
+        PanpicDo.Location = New Point(205, 12)
+        PanTime.Location = New Point(Math.Max(300, Pwmp.Width - PanTime.Width), 6)
+    End Sub
+#End Region
+
+#Region "拖动滑块"
+    Private Sub PplayProgress_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PplayProgress.MouseDown, PVolumeProgress.MouseDown
+        BDragX = e.X
+    End Sub
+
+    ''' <summary>
+    ''' Dragging the seek thumb moves it within 0 to Pwmp.Width - 16, and TplayProgress seeks once.
+    ''' </summary>
+    Private Sub PplayProgress_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PplayProgress.MouseMove
+        If e.Button = MouseButtons.Left Then
+            PplayProgress.Left = Math.Max(0, Math.Min(PplayProgress.Left + e.X - BDragX, Pwmp.Width - 16))
+            TplayProgress.Enabled = True
+        End If
+    End Sub
+
+    ''' <summary>
+    ''' Dragging the volume knob moves it within 0 to Pwmp.Width - 12, and TimerVolume sets the
+    ''' volume once.
+    ''' </summary>
+    Private Sub PVolumeProgress_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PVolumeProgress.MouseMove
+        If e.Button = MouseButtons.Left Then
+            PVolumeProgress.Left = Math.Max(0, Math.Min(PVolumeProgress.Left + e.X - BDragX, Pwmp.Width - 12))
+            TimerVolume.Enabled = True
+        End If
+    End Sub
+#End Region
+
 #Region "按键处理"
     ''' <summary>
     ''' The keys the menus name: F1 help, F5 the show button, Esc back to the window.

@@ -120,7 +120,7 @@ Partial Public Class Fmain
           ' 100 gives ts 1253, shown as "2:5.3".
           Dim ts As Integer = BVp(BCur).Duration / 100
           TAvi.Enabled = True
-          ImagePlay.BackgroundImage = Image.FromFile(Dirstr & "ico\wmp\pause.png")
+          ImagePlay.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/pause.png")
           LbAlltime.Text = ts \ 600 & ":" & (ts Mod 600) \ 10 & "." & Int(ts Mod 10)
         Catch
           ' BCur is already flipped and TMoveAdd already started when this runs. TAvi stays off
@@ -188,7 +188,7 @@ Partial Public Class Fmain
           ' "0:7.5".
           bfg = My.Settings.cb照片停留 * 10
           TPic.Enabled = True
-          ImagePlay.BackgroundImage = Image.FromFile(Dirstr & "ico\wmp\pause.png")
+          ImagePlay.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/pause.png")
           LbAlltime.Text = bfg \ 600 & ":" & (bfg Mod 600) \ 10 & "." & Int(bfg Mod 10)
           IsImage = True
         Catch
@@ -225,7 +225,7 @@ Partial Public Class Fmain
       BpicTimeN = 0
     ElseIf My.Settings.Cyc = 0 Or (My.Settings.PlayI >= ListSong.Items.Count - 1 And My.Settings.Cyc = 2) Or ListSong.SelectedIndex < 0 Or ListSong.Items.Count < 1 Then
       TPic.Enabled = False
-      ImagePlay.BackgroundImage = Image.FromFile(Dirstr & "ico\wmp\play.png")
+      ImagePlay.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/play.png")
       ' PlayEnd 1 blanks the picture, 2 switches to the background file, and 0 leaves the last
       ' picture shown.
       If My.Settings.PlayEnd = 1 Then BF(BCur).BackgroundImage = Nothing
@@ -268,7 +268,7 @@ Partial Public Class Fmain
       End If
     ElseIf My.Settings.Cyc = 0 Or (My.Settings.PlayI >= ListSong.Items.Count - 1 And My.Settings.Cyc = 2) Or ListSong.SelectedIndex < 0 Or ListSong.Items.Count < 1 Then
       TAvi.Enabled = False
-      ImagePlay.BackgroundImage = Image.FromFile(Dirstr & "ico\wmp\play.png")
+      ImagePlay.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/play.png")
       ' PlayEnd 0 leaves the last frame and shows the full length as the elapsed time.
       If My.Settings.PlayEnd = 0 Then
         Dim ts As Integer = BVp(BCur).Duration / 100
@@ -297,7 +297,7 @@ Partial Public Class Fmain
     If TBkFile.Image Is Nothing Then
       TPic.Enabled = False
       TAvi.Enabled = False
-      ImagePlay.BackgroundImage = Image.FromFile(Dirstr & "ico\wmp\play.png")
+      ImagePlay.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/play.png")
       BF(BCur).BackgroundImage = Nothing
       BVp(BCur).Stop()
       If ExBk.Visible Then BexVp(BCur).Stop()
@@ -350,7 +350,7 @@ Partial Public Class Fmain
     End If
   End Sub
 
-  Private Sub Fmain_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ListSong.DragEnter, Picbk.DragEnter, PicBkFile.DragEnter
+  Private Sub Fmain_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ListSong.DragEnter, Picbk.DragEnter, PicBkFile.DragEnter, PicbkfileBox.DragEnter
     If e.Data.GetDataPresent(DataFormats.FileDrop) Then e.Effect = DragDropEffects.All
   End Sub
 #End Region

@@ -283,7 +283,7 @@ Partial Public Class Fmain
         End If
         ' These run even when extended mode was not entered. T1000_Tick rewrites the button from
         ' the real state on its next tick.
-        ToolSecondShowFull.Image = Image.FromFile(Dirstr & "ico\ExitFull.png")
+        ToolSecondShowFull.Image = Image.FromFile(Dirstr & "ico/ExitFull.png")
         ToolSecondShowFull.Text = "退出扩展"
         ToolSecondShowFull.ToolTipText = "退出扩展 Esc"
         MFull.Text = ToolSecondShowFull.Text
@@ -291,7 +291,7 @@ Partial Public Class Fmain
         Me.Activate()
     End Sub
     Public Sub 全屏显示ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 全屏显示ToolStripMenuItem.Click
-        ToolSecondShowFull.Image = Image.FromFile(Dirstr & "ico\ExitFull.png")
+        ToolSecondShowFull.Image = Image.FromFile(Dirstr & "ico/ExitFull.png")
         ToolSecondShowFull.Text = "退出全屏"
         ToolSecondShowFull.ToolTipText = "退出全屏 Esc"
         MFull.Text = ToolSecondShowFull.Text
@@ -314,7 +314,7 @@ Partial Public Class Fmain
 
     Public Sub 窗口模式ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 窗口模式ToolStripMenuItem.Click
         If (Screen.AllScreens.Count > 1) And Not ExFA.Visible Then
-            ToolSecondShowFull.Image = Image.FromFile(Dirstr & "ico\ExitFull.png")
+            ToolSecondShowFull.Image = Image.FromFile(Dirstr & "ico/ExitFull.png")
             ToolSecondShowFull.Text = "扩展显示"
             ToolSecondShowFull.ToolTipText = "扩展显示 F5"
         Else
@@ -358,12 +358,12 @@ Partial Public Class Fmain
     Private Sub PplayProgress_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles PplayProgress.MouseEnter
         ' A missing or unreadable icon keeps the previous image instead of throwing.
         On Error Resume Next
-        PplayProgress.BackgroundImage = Image.FromFile(Dirstr & "ico\wmp\PlayProgressDown.png")
+        PplayProgress.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/PlayProgressDown.png")
     End Sub
 
     Private Sub PplayProgress_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PplayProgress.MouseLeave
         On Error Resume Next
-        PplayProgress.BackgroundImage = Image.FromFile(Dirstr & "ico\wmp\PlayProgress.png")
+        PplayProgress.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/PlayProgress.png")
 
     End Sub
 
@@ -412,7 +412,7 @@ Partial Public Class Fmain
             End If
             Lbmovetime.Text = "0"
             PplayProgress.Left = 0
-            ImagePlay.BackgroundImage = Image.FromFile(Dirstr & "ico\wmp\play.png")
+            ImagePlay.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/play.png")
         End If
         ' A BpicTimeN strictly between 0 and cb照片停留 is the same condition ImagePlay_Click uses to
         ' resume a photo. Stop therefore also clears a paused photo.
@@ -425,7 +425,7 @@ Partial Public Class Fmain
             End If
             Lbmovetime.Text = "0"
             PplayProgress.Left = 0
-            ImagePlay.BackgroundImage = Image.FromFile(Dirstr & "ico\wmp\play.png")
+            ImagePlay.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/play.png")
         End If
 
     End Sub
@@ -435,12 +435,12 @@ Partial Public Class Fmain
     ''' </summary>
     Public Sub PimagePlayPause(ByVal i As Int32)
         If i = 0 Then
-            If My.Computer.FileSystem.FileExists(Dirstr & "ico\Wmp\play.png") Then
-                ImagePlay.BackgroundImage = Image.FromFile(Dirstr & "ico\Wmp\play.png")
+            If My.Computer.FileSystem.FileExists(Dirstr & "ico/wmp/play.png") Then
+                ImagePlay.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/play.png")
             End If
         Else
-            If My.Computer.FileSystem.FileExists(Dirstr & "ico\Wmp\pause.png") Then
-                ImagePlay.BackgroundImage = Image.FromFile(Dirstr & "ico\Wmp\pause.png")
+            If My.Computer.FileSystem.FileExists(Dirstr & "ico/wmp/pause.png") Then
+                ImagePlay.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/pause.png")
             End If
         End If
 
@@ -518,12 +518,12 @@ Partial Public Class Fmain
     ''' MouseUp shares the hover image so that releasing the button restores it.
     ''' </summary>
     Private Sub ImageLeft_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImageLeft.MouseUp, ImageLeft.MouseEnter
-        ImageLeft.BackgroundImage = Image.FromFile(Dirstr & "ico\wmp\LeftMove.png")
+        ImageLeft.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/LeftMove.png")
 
     End Sub
 
     Private Sub ImageLeft_MMouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImageLeft.MouseLeave, ImageLeft.MouseDown
-        ImageLeft.BackgroundImage = Image.FromFile(Dirstr & "ico\wmp\LeftDown.png")
+        ImageLeft.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/LeftDown.png")
     End Sub
 
     Private Sub ImageRight_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImageRight.Click
@@ -544,19 +544,19 @@ Partial Public Class Fmain
     End Sub
 
     Private Sub ImageRight_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImageRight.MouseUp, ImageRight.MouseEnter
-        ImageRight.BackgroundImage = Image.FromFile(Dirstr & "ico\wmp\RightMove.png")
+        ImageRight.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/RightMove.png")
     End Sub
 
     Private Sub ImageRight_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImageRight.MouseLeave, ImageRight.MouseDown
 
-        ImageRight.BackgroundImage = Image.FromFile(Dirstr & "ico\wmp\RightDown.png")
+        ImageRight.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/RightDown.png")
     End Sub
 
     Private Sub ImageVolume_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImageVolume.MouseEnter
         If My.Settings.Mute Then
-            ImageVolume.BackgroundImage = Image.FromFile(Dirstr & "ico\wmp\VolumeNoMove.png")
+            ImageVolume.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/VolumeNoMove.png")
         Else
-            ImageVolume.BackgroundImage = Image.FromFile(Dirstr & "ico\wmp\VolumeYesMove.png")
+            ImageVolume.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/VolumeYesMove.png")
 
         End If
 
@@ -566,9 +566,9 @@ Partial Public Class Fmain
     Private Sub ImageVolume_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImageVolume.MouseLeave
 
         If My.Settings.Mute Then
-            ImageVolume.BackgroundImage = Image.FromFile(Dirstr & "ico\wmp\VolumeNoDown.png")
+            ImageVolume.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/VolumeNoDown.png")
         Else
-            ImageVolume.BackgroundImage = Image.FromFile(Dirstr & "ico\wmp\VolumeYesDown.png")
+            ImageVolume.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/VolumeYesDown.png")
         End If
 
     End Sub

@@ -6,7 +6,7 @@ Partial Public Class Fmain
 
     Private Sub ImageVolume_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImageVolume.Click
         If My.Settings.Mute Then
-            ImageVolume.BackgroundImage = Image.FromFile(Dirstr & "ico\wmp\VolumeYesDown.png")
+            ImageVolume.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/VolumeYesDown.png")
             ' A stored volume below 1 would unmute to silence, so 40 is used instead.
             My.Settings.Volume = IIf(My.Settings.Volume < 1, 40, My.Settings.Volume)
             BVp(BCur).SetVolume(My.Settings.Volume)
@@ -16,7 +16,7 @@ Partial Public Class Fmain
             ' also resizes the fill bar.
             PVolumeProgress.Left = My.Settings.Volume / 2
         Else
-            ImageVolume.BackgroundImage = Image.FromFile(Dirstr & "ico\wmp\VolumeNoDown.png")
+            ImageVolume.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/VolumeNoDown.png")
             My.Settings.Mute = True
             My.Settings.Save()
             BVp(BCur).SetVolume(0)
@@ -28,39 +28,39 @@ Partial Public Class Fmain
     ''' MouseUp shares the hover image and MouseDown shares the leave image.
     ''' </summary>
     Private Sub ImageStop_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles ImageStop.MouseUp, ImageStop.MouseEnter
-        ImageStop.BackgroundImage = Image.FromFile(Dirstr & "ico\wmp\StopMove.png")
+        ImageStop.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/StopMove.png")
     End Sub
     Private Sub ImageStop_MMouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles ImageStop.MouseLeave, ImageStop.MouseDown
-        ImageStop.BackgroundImage = Image.FromFile(Dirstr & "ico\wmp\StopDown.png")
+        ImageStop.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/StopDown.png")
     End Sub
     Private Sub ImagePlay_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ImagePlay.MouseDown
         ' While TAvi or TPic is enabled, the button shows pause images; otherwise it shows play
         ' images.
         If TAvi.Enabled Or TPic.Enabled Then
-            ImagePlay.BackgroundImage = Image.FromFile(Dirstr & "ico\wmp\pausedown.png")
+            ImagePlay.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/pausedown.png")
         Else
-            ImagePlay.BackgroundImage = Image.FromFile(Dirstr & "ico\wmp\playdown.png")
+            ImagePlay.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/playdown.png")
         End If
     End Sub
     Private Sub ImagePlay_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles ImagePlay.MouseEnter
         If TAvi.Enabled Or TPic.Enabled Then
-            ImagePlay.BackgroundImage = Image.FromFile(Dirstr & "ico\wmp\pausemove.png")
+            ImagePlay.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/pausemove.png")
         Else
-            ImagePlay.BackgroundImage = Image.FromFile(Dirstr & "ico\wmp\playmove.png")
+            ImagePlay.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/playmove.png")
         End If
     End Sub
     Private Sub ImagePlay_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles ImagePlay.MouseLeave
         If TAvi.Enabled Or TPic.Enabled Then
-            ImagePlay.BackgroundImage = Image.FromFile(Dirstr & "ico\wmp\pause.png")
+            ImagePlay.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/pause.png")
         Else
-            ImagePlay.BackgroundImage = Image.FromFile(Dirstr & "ico\wmp\play.png")
+            ImagePlay.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/play.png")
         End If
     End Sub
     Private Sub ImagePlay_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ImagePlay.MouseUp
         If TAvi.Enabled Or TPic.Enabled Then
-            ImagePlay.BackgroundImage = Image.FromFile(Dirstr & "ico\wmp\pausemove.png")
+            ImagePlay.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/pausemove.png")
         Else
-            ImagePlay.BackgroundImage = Image.FromFile(Dirstr & "ico\wmp\playmove.png")
+            ImagePlay.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/playmove.png")
         End If
     End Sub
 
@@ -70,11 +70,11 @@ Partial Public Class Fmain
     Private Sub PVolumeProgress_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles PVolumeProgress.MouseEnter
         ' A missing image file leaves the previous image in place.
         On Error Resume Next
-        PVolumeProgress.BackgroundImage = Image.FromFile(Dirstr & "ico\wmp\VolumeProgressDown.png")
+        PVolumeProgress.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/VolumeProgressDown.png")
     End Sub
     Private Sub PVolumeProgress_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles PVolumeProgress.MouseLeave
         On Error Resume Next
-        PVolumeProgress.BackgroundImage = Image.FromFile(Dirstr & "ico\wmp\VolumeProgress.png")
+        PVolumeProgress.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/VolumeProgress.png")
     End Sub
     Private Sub PVolumeColorBak_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PVolumeColorBak.MouseClick
         ' The click point is offset by 6 to centre the knob under the cursor, then clamped to
@@ -92,11 +92,11 @@ Partial Public Class Fmain
         My.Settings.Save()
         ' The volume read back from the player decides the mute icon and setting.
         If BVp(BCur).GetVolume = 0 Then
-            ImageVolume.BackgroundImage = Image.FromFile(Dirstr & "ico\Wmp\VolumeNoDown.png")
+            ImageVolume.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/VolumeNoDown.png")
             My.Settings.Mute = True
             My.Settings.Save()
         Else
-            ImageVolume.BackgroundImage = Image.FromFile(Dirstr & "ico\Wmp\VolumeYesDown.png")
+            ImageVolume.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/VolumeYesDown.png")
             My.Settings.Mute = False
             My.Settings.Save()
         End If

@@ -51,8 +51,17 @@ Public Class VlcPlayer
         Player = libvlc_media_player_new(Instance)
     End Sub
 
+    ''' <summary>
+    ''' On X11 libVLC draws into the window itself, under its child windows, so the video goes to
+    ''' the top-most control that fills the window (such as the cover panel of FA).
+    ''' </summary>
     Public Sub SetRenderWindow(ByVal handle As IntPtr)
         If Environment.OSVersion.Platform = PlatformID.Unix Then
+            Dim c As Control = Control.FromHandle(handle)
+            Do While c IsNot Nothing AndAlso c.Controls.Count > 0
+                c = c.Controls(0)
+            Loop
+            If c IsNot Nothing Then handle = c.Handle
             libvlc_media_player_set_xwindow(Player, CUInt(handle.ToInt64))
         Else
             libvlc_media_player_set_hwnd(Player, handle)
