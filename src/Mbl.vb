@@ -18,7 +18,7 @@ Module Mbl
     Public BaviFileNameCount As Integer
     Public BSongHeight As Integer = 20 '列表行高
 
-    Public Dirstr As String = My.Application.Info.DirectoryPath & IO.Path.DirectorySeparatorChar
+    Public Dirstr As String = AppDomain.CurrentDomain.BaseDirectory.TrimEnd(IO.Path.DirectorySeparatorChar) & IO.Path.DirectorySeparatorChar
     Public Loaded As Boolean
     Public ExMovieString As String = "*.avi;*.mp4;*.wmv;*.mpg;*.mpeg;*.mov;*.mkv;*.flv;*.vob;*.3gp;"
     Public ExMusString As String = "*.mp3;*.wav;*.wma;*.ogg;*.flac;*.m4a;"

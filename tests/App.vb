@@ -8,9 +8,15 @@ Imports System.Threading
 ''' runs test steps there. Message and input boxes that a step opens are answered and their texts
 ''' kept in Said.
 ''' </summary>
-Public Module App
+Friend Module App
     Public Main As Fmain
     Public Said As New List(Of String)
+
+    Public ReadOnly Property Settings As nordanix.My.MySettings
+        Get
+            Return nordanix.My.MySettings.Default
+        End Get
+    End Property
     Public Answer As String = ""
 
     Public Sub Start()
@@ -24,15 +30,31 @@ Public Module App
             Thread.Sleep(100)
             If Application.OpenForms.Count > 0 Then Main = TryCast(Application.OpenForms(0), Fmain)
         Loop
-        Do While Not Main.IsHandleCreated
+        Do While (Not Main.IsHandleCreated Or Not Loaded) And Date.Now < until
             Thread.Sleep(100)
         Loop
+        If Not Loaded Then Throw New Exception("not started: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(f) f.GetType.Name & " " & f.Text)))
     End Sub
 
     ''' <summary>Runs a step on the UI thread and waits for it, answering any box it opens.</summary>
     Public Sub Ui(ByVal stepCode As Action)
+        Ui(Function()
+               stepCode()
+               Return True
+           End Function)
+    End Sub
+
+    Public Function Ui(Of T)(ByVal stepCode As Func(Of T)) As T
         Start()
-        Dim r As IAsyncResult = Main.BeginInvoke(stepCode)
+        Dim failed As Exception = Nothing
+        Dim result As T
+        Dim r As IAsyncResult = Main.BeginInvoke(Sub()
+                                                     Try
+                                                         result = stepCode()
+                                                     Catch ex As Exception
+                                                         failed = ex
+                                                     End Try
+                                                 End Sub)
         Dim until As Date = Date.Now.AddSeconds(30)
         Do Until r.IsCompleted Or Date.Now > until
             Thread.Sleep(50)
@@ -44,8 +66,11 @@ Public Module App
                 End If
             Next
         Loop
+        If Not r.IsCompleted Then Throw New TimeoutException("step still running; boxes said: " & String.Join(" | ", Said))
         Main.EndInvoke(r)
-    End Sub
+        If failed IsNot Nothing Then Throw New Exception(failed.Message, failed)
+        Return result
+    End Function
 
     Private Sub AnswerBox(ByVal box As Form)
         If box.IsDisposed Then Exit Sub
@@ -54,6 +79,9 @@ Public Module App
         Dim ok As IButtonControl = box.AcceptButton
         For Each c As Control In All(box)
             If TypeOf c Is TextBox Then edit = c Else If c.Text <> "" Then texts.Add(c.Text)
+        Next
+        For Each f As FieldInfo In box.GetType.GetFields(BindingFlags.NonPublic Or BindingFlags.Instance)
+            If f.FieldType Is GetType(String) Then texts.Add(f.GetValue(box))
         Next
         Said.Add(String.Join(" ", texts))
         If edit IsNot Nothing Then edit.Text = Answer
@@ -82,6 +110,15 @@ Public Module App
     Public Sub Wait(ByVal ms As Integer)
         Thread.Sleep(ms)
     End Sub
+
+    ''' <summary>Waits until the condition, read on the UI thread, holds (5 s at the most).</summary>
+    Public Function WaitFor(ByVal condition As Func(Of Boolean)) As Boolean
+        Dim until As Date = Date.Now.AddSeconds(5)
+        Do Until Ui(condition) Or Date.Now > until
+            Thread.Sleep(100)
+        Loop
+        Return Ui(condition)
+    End Function
 
     ''' <summary>A WAV file of the given seconds of a tone, made here.</summary>
     Public Function MakeWav(ByVal name As String, ByVal seconds As Double) As String
