@@ -103,6 +103,44 @@ Partial Public Class Fmain
     End Sub
 #End Region
 
+#Region "播放列表"
+    ''' <summary>
+    ''' 添加: the chosen files are appended to the list as a drop on it appends them.
+    ''' </summary>
+    Private Sub cmdnew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdnew.Click
+        OpenPic.Filter = "视频·音乐·图片|" & ExMovieString & ExMusString & ExPicString
+        OpenPic.FilterIndex = 1
+        OpenPic.FileName = ""
+        OpenPic.Multiselect = True
+        If OpenPic.ShowDialog = Windows.Forms.DialogResult.OK Then
+            Fmain_DragDrop(ListSong, New DragEventArgs(New DataObject(DataFormats.FileDrop, OpenPic.FileNames), 0, 0, 0, DragDropEffects.All, DragDropEffects.All))
+        End If
+        OpenPic.Multiselect = False
+    End Sub
+
+    ''' <summary>
+    ''' 删除: the selected row leaves the list and both arrays; PlayI stays on the playing item.
+    ''' </summary>
+    Private Sub cmddel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmddel.Click
+        Dim i As Int32 = ListSong.SelectedIndex
+        If i >= 0 Then
+            ListSong.Items.RemoveAt(i)
+            For d As Int32 = i To BaviFileNameCount - 2
+                BaviFileName(d) = BaviFileName(d + 1)
+                BaviFileNameShow(d) = BaviFileNameShow(d + 1)
+            Next
+            BaviFileNameCount -= 1
+            If My.Settings.PlayI > i Then
+                My.Settings.PlayI = My.Settings.PlayI - 1
+                My.Settings.Save()
+            End If
+            ListSong.Height = Math.Max(ListSong.Items.Count * BSongHeight, PanList.Height - 1)
+            Pplay.Location = New Point(2, My.Settings.PlayI * BSongHeight + ListSong.Top + 1)
+            BsongChange = True
+        End If
+    End Sub
+#End Region
+
 #Region "按键处理"
     ''' <summary>
     ''' The keys the menus name: F1 help, F5 the show button, Esc back to the window.

@@ -346,6 +346,7 @@ Partial Public Class Fmain
           sInvalidFiles &= "，" & bName
         End If
       Next
+      ListSong.Height = Math.Max(ListSong.Items.Count * BSongHeight, PanList.Height - 1)
       If Not sInvalidFiles = "" Then MsgBox("不支持的文件：" & sInvalidFiles & "。")
     End If
   End Sub

@@ -27,7 +27,7 @@ Partial Public Class Fmain
             Do While InStr(s1, "^") - InStr(s1, "#") > 2
                 s2 = Mid(s1, InStr(s1, "#") + 1, InStr(s1, "^") - InStr(s1, "#") - 1)
                 s1 = Mid(s1, InStr(s1, s2) + Len(s2) + 1)
-                If InStr(s2, ":") < 1 Then
+                If InStr(s2, ":") < 1 And Not System.IO.Path.IsPathRooted(s2) Then
                     s2 = Application.StartupPath + "\" + s2
                 End If
                 If My.Computer.FileSystem.FileExists(s2) = True Then
@@ -41,6 +41,7 @@ Partial Public Class Fmain
             ListSong.Location = New Point(18, 0)
             Pplay.Visible = False
             ListSong.Enabled = True
+            ListSong.Visible = True
             BsongChange = False
         Else
             MsgBox("找不到播放列表的记录!")
@@ -96,6 +97,7 @@ Partial Public Class Fmain
             Pplay.Visible = False
         End If
         ListSong.Enabled = True
+        ListSong.Visible = True
         BsongChange = False
     End Sub
 
@@ -107,8 +109,8 @@ Partial Public Class Fmain
         If BtSl.Tag <> "" Then
             If MsgBox("确定删除:" + BtSl.Text, MsgBoxStyle.OkCancel) = MsgBoxResult.Ok Then
                 ListSong.Items.Clear()
-                If My.Computer.FileSystem.FileExists(ListSong.Tag) Then
-                    My.Computer.FileSystem.DeleteFile(ListSong.Tag)
+                If My.Computer.FileSystem.FileExists(BtSl.Tag) Then
+                    My.Computer.FileSystem.DeleteFile(BtSl.Tag)
                 End If
                 BtSl.Text = "打开或新建列表"
                 BtSl.Tag = ""

@@ -18,6 +18,7 @@ Friend Module App
         End Get
     End Property
     Public Answer As String = ""
+    Public Yes As Boolean = True
 
     Public Sub Start()
         If Main IsNot Nothing Then Exit Sub
@@ -75,17 +76,23 @@ Friend Module App
     Private Sub AnswerBox(ByVal box As Form)
         If box.IsDisposed Then Exit Sub
         Dim texts As New List(Of String)
-        Dim edit As TextBox = Nothing
-        Dim ok As IButtonControl = box.AcceptButton
+        Dim buttons As New List(Of Button)
         For Each c As Control In All(box)
-            If TypeOf c Is TextBox Then edit = c Else If c.Text <> "" Then texts.Add(c.Text)
+            If TypeOf c Is TextBox OrElse (TypeOf c Is ComboBox AndAlso CType(c, ComboBox).DropDownStyle = ComboBoxStyle.DropDown) Then
+                c.Text = Answer
+            ElseIf TypeOf c Is Button Then
+                buttons.Add(c)
+            ElseIf TypeOf c Is Label Then
+                texts.Add(c.Text)
+            End If
         Next
         For Each f As FieldInfo In box.GetType.GetFields(BindingFlags.NonPublic Or BindingFlags.Instance)
             If f.FieldType Is GetType(String) Then texts.Add(f.GetValue(box))
         Next
         Said.Add(String.Join(" ", texts))
-        If edit IsNot Nothing Then edit.Text = Answer
-        If ok IsNot Nothing Then ok.PerformClick() Else box.Close()
+        Dim names() As String = If(Yes, {"OK", "Yes", "Open", "确定"}, {"Cancel", "No", "取消"})
+        Dim pick As Button = buttons.FirstOrDefault(Function(b) names.Contains(b.Text.Replace("&", "")))
+        If pick IsNot Nothing Then pick.PerformClick() Else box.Close()
     End Sub
 
     Private Iterator Function All(ByVal c As Control) As IEnumerable(Of Control)

@@ -14,6 +14,16 @@ Namespace My
             End Get
         End Property
 
+        ''' <summary>
+        ''' Sets every setting again before saving: Mono writes a setting that was not set as empty.
+        ''' </summary>
+        Public Overrides Sub Save()
+            For Each p As Global.System.Configuration.SettingsProperty In Me.Properties
+                Me(p.Name) = Me(p.Name)
+            Next
+            MyBase.Save()
+        End Sub
+
         <Global.System.Configuration.UserScopedSettingAttribute(), Global.System.Configuration.DefaultSettingValueAttribute("False")> _
         Public Property Mute() As Boolean
             Get
