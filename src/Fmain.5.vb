@@ -157,7 +157,7 @@ Partial Public Class Fmain
         OpenPic.FilterIndex = 1
         OpenPic.Filter = "视频·图片|" & ExMovieString & ExPicString
         If My.Computer.FileSystem.FileExists(My.Settings.BkFile) Then
-            OpenPic.InitialDirectory = Strings.Left(My.Settings.BkFile, InStrRev(My.Settings.BkFile, "\") - 1)
+            OpenPic.InitialDirectory = System.IO.Path.GetDirectoryName(My.Settings.BkFile)
             OpenPic.FileName = My.Settings.BkFile
         Else
             OpenPic.FileName = ""

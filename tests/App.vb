@@ -62,8 +62,8 @@ Friend Module App
             For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
                 Dim box As Form = f
                 If box.Modal AndAlso box.GetType.Assembly IsNot GetType(Fmain).Assembly Then
-                    Main.BeginInvoke(Sub() AnswerBox(box))
-                    Thread.Sleep(200)
+                    Thread.Sleep(500)
+                    Main.Invoke(Sub() AnswerBox(box))
                 End If
             Next
         Loop
@@ -74,7 +74,7 @@ Friend Module App
     End Function
 
     Private Sub AnswerBox(ByVal box As Form)
-        If box.IsDisposed Then Exit Sub
+        If box.IsDisposed OrElse Not box.Visible Then Exit Sub
         Dim texts As New List(Of String)
         Dim buttons As New List(Of Button)
         For Each c As Control In All(box)
@@ -137,6 +137,42 @@ Friend Module App
             w.Write("data".ToCharArray) : w.Write(n * 2)
             For i As Integer = 0 To n - 1
                 w.Write(CShort(Math.Sin(i / 8.0) * 8000))
+            Next
+        End Using
+        Return path
+    End Function
+
+    ''' <summary>An uncompressed AVI video of 32x24 frames at 10 a second, made here.</summary>
+    Public Function MakeAvi(ByVal name As String, ByVal frames As Integer) As String
+        Dim path As String = IO.Path.Combine(IO.Path.GetTempPath, name)
+        Dim size As Integer = 32 * 24 * 3
+        Using w As New BinaryWriter(File.Create(path))
+            Dim tag = Sub(t As String) w.Write(t.ToCharArray)
+            tag("RIFF") : w.Write(4 + 8 + 192 + 12 + frames * (8 + size) + 8 + frames * 16) : tag("AVI ")
+            tag("LIST") : w.Write(192) : tag("hdrl")
+            tag("avih") : w.Write(56)
+            For Each v As Integer In {100000, size * 10, 0, &H10, frames, 0, 1, size, 32, 24, 0, 0, 0, 0}
+                w.Write(v)
+            Next
+            tag("LIST") : w.Write(116) : tag("strl")
+            tag("strh") : w.Write(56) : tag("vids") : tag("DIB ")
+            For Each v As Integer In {0, 0, 0, 1, 10, 0, frames, size, -1, 0, 0, 24 * 65536 + 32}
+                w.Write(v)
+            Next
+            tag("strf") : w.Write(40)
+            For Each v As Integer In {40, 32, 24, 65536 * 24 + 1, 0, size, 0, 0, 0, 0}
+                w.Write(v)
+            Next
+            tag("LIST") : w.Write(4 + frames * (8 + size)) : tag("movi")
+            For i As Integer = 0 To frames - 1
+                tag("00db") : w.Write(size)
+                For p As Integer = 0 To size - 1
+                    w.Write(CByte(If(p Mod 3 = 2, 200, i * 8 Mod 256)))
+                Next
+            Next
+            tag("idx1") : w.Write(frames * 16)
+            For i As Integer = 0 To frames - 1
+                tag("00db") : w.Write(&H10) : w.Write(4 + i * (8 + size)) : w.Write(size)
             Next
         End Using
         Return path
