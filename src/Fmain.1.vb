@@ -49,11 +49,17 @@ Partial Public Class Fmain
     End Sub
 
     ''' <summary>
-    ''' The start's second step, once the window is up: the first layout.
+    ''' The start's second step, once the window is up: the first layout, the update check and
+    ''' the verse read off the UI thread (TUpdata shows them), and the registration reminder.
     ''' </summary>
     Private Sub TStart_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TStart.Tick
         TStart.Enabled = False
         TReSize_Tick(TReSize, Nothing)
+        Dim tUp As New System.Threading.Thread(AddressOf setA)
+        tUp.IsBackground = True
+        tUp.Start()
+        TUpdata.Enabled = True
+        If My.Settings.Reg = 0 Then TimerReg.Enabled = True
     End Sub
 
     Private Sub Fmain_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Resize, Me.LocationChanged

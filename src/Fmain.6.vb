@@ -241,7 +241,8 @@ Partial Public Class Fmain
         myRequest.KeepAlive = False
         Dim sr As New System.IO.StreamReader(myResponse.GetResponseStream, _
 System.Text.Encoding.Default)
-        Return sr.ReadToEnd()
+        ReadNet = sr.ReadToEnd()
+        myResponse.Close()
     End Function
 
     Private Function Readmsg(ByVal iverstr As String, ByVal imsg As String) As String

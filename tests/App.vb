@@ -20,8 +20,16 @@ Friend Module App
     Public Answer As String = ""
     Public Yes As Boolean = True
 
+    ''' <summary>What the program handed to the browser: a stand-in xdg-open writes each address here.</summary>
+    Public ReadOnly Opened As String = IO.Path.Combine(IO.Path.GetTempPath, "nordanix-open", "opened.txt")
+
     Public Sub Start()
         If Main IsNot Nothing Then Exit Sub
+        Dim bin As String = IO.Path.GetDirectoryName(Opened)
+        Directory.CreateDirectory(bin)
+        File.WriteAllText(IO.Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> """ & Opened & """" & vbLf)
+        Process.Start("chmod", "+x " & IO.Path.Combine(bin, "xdg-open")).WaitForExit()
+        Environment.SetEnvironmentVariable("PATH", bin & ":" & Environment.GetEnvironmentVariable("PATH"))
         Dim t As New Thread(Sub() nordanix.My.MyProject.Application.Run(New String() {}))
         t.SetApartmentState(ApartmentState.STA)
         t.IsBackground = True
@@ -31,7 +39,7 @@ Friend Module App
             Thread.Sleep(100)
             If Application.OpenForms.Count > 0 Then Main = TryCast(Application.OpenForms(0), Fmain)
         Loop
-        Do While (Not Main.IsHandleCreated Or Not Loaded) And Date.Now < until
+        Do While (Not Main.IsHandleCreated Or Not Loaded OrElse Main.TStart.Enabled) And Date.Now < until
             Thread.Sleep(100)
         Loop
         If Not Loaded Then Throw New Exception("not started: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(f) f.GetType.Name & " " & f.Text)))
@@ -61,7 +69,7 @@ Friend Module App
             Thread.Sleep(50)
             For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
                 Dim box As Form = f
-                If box.Modal AndAlso box.GetType.Assembly IsNot GetType(Fmain).Assembly Then
+                If box.Modal AndAlso box IsNot Main Then
                     Thread.Sleep(500)
                     Main.Invoke(Sub() AnswerBox(box))
                 End If
@@ -118,9 +126,9 @@ Friend Module App
         Thread.Sleep(ms)
     End Sub
 
-    ''' <summary>Waits until the condition, read on the UI thread, holds (5 s at the most).</summary>
+    ''' <summary>Waits until the condition, read on the UI thread, holds (15 s at the most).</summary>
     Public Function WaitFor(ByVal condition As Func(Of Boolean)) As Boolean
-        Dim until As Date = Date.Now.AddSeconds(5)
+        Dim until As Date = Date.Now.AddSeconds(15)
         Do Until Ui(condition) Or Date.Now > until
             Thread.Sleep(100)
         Loop

@@ -144,6 +144,7 @@ Public Class PlaybackTests
                Settings.Cyc = 3
                Settings.cb照片停留 = 3
                Raise(Main, "OnLoad", EventArgs.Empty)
+               Main.TStart.Enabled = False
            End Sub)
         Assert.True(Ui(Function() Main.RdAllcyc.Checked))
         Assert.Equal("3秒", Ui(Function() Main.Cb照片停留时间.SelectedItem))

@@ -5,7 +5,6 @@ Public Class PlaylistTests
     Public Sub New()
         App.Start()
         Ui(Sub() Main.TListClean.PerformClick())
-        Said.Clear()
     End Sub
 
     Private Function Rows() As String
@@ -123,6 +122,7 @@ Public Class PlaylistTests
         Ui(Sub()
                Main.TListClean.PerformClick()
                Raise(Main, "OnLoad", EventArgs.Empty)
+               Main.TStart.Enabled = False
            End Sub)
         Assert.Equal(Png & "|" & Wav, Rows())
     End Sub
