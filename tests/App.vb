@@ -18,18 +18,9 @@ Friend Module App
         End Get
     End Property
     Public Answer As String = ""
-    Public Yes As Boolean = True
-
-    ''' <summary>What the program handed to the browser: a stand-in xdg-open writes each address here.</summary>
-    Public ReadOnly Opened As String = IO.Path.Combine(IO.Path.GetTempPath, "nordanix-open", "opened.txt")
 
     Public Sub Start()
         If Main IsNot Nothing Then Exit Sub
-        Dim bin As String = IO.Path.GetDirectoryName(Opened)
-        Directory.CreateDirectory(bin)
-        File.WriteAllText(IO.Path.Combine(bin, "xdg-open"), "#!/bin/sh" & vbLf & "echo ""$1"" >> """ & Opened & """" & vbLf)
-        Process.Start("chmod", "+x " & IO.Path.Combine(bin, "xdg-open")).WaitForExit()
-        Environment.SetEnvironmentVariable("PATH", bin & ":" & Environment.GetEnvironmentVariable("PATH"))
         Dim t As New Thread(Sub() nordanix.My.MyProject.Application.Run(New String() {}))
         t.SetApartmentState(ApartmentState.STA)
         t.IsBackground = True
@@ -98,7 +89,7 @@ Friend Module App
             If f.FieldType Is GetType(String) Then texts.Add(f.GetValue(box))
         Next
         Said.Add(String.Join(" ", texts))
-        Dim names() As String = If(Yes, {"OK", "Yes", "Open", "确定"}, {"Cancel", "No", "取消"})
+        Dim names() As String = {"OK", "Yes", "Open", "确定"}
         Dim pick As Button = buttons.FirstOrDefault(Function(b) names.Contains(b.Text.Replace("&", "")))
         If pick IsNot Nothing Then pick.PerformClick() Else box.Close()
     End Sub

@@ -2,7 +2,6 @@ Public Class SiteTests
     Public Sub New()
         App.Start()
         Answer = ""
-        Yes = True
     End Sub
 
     <Fact>
