@@ -35,7 +35,7 @@ Partial Public Class Fmain
         If Not My.Computer.FileSystem.DirectoryExists(Dirstr & "List") Then
             My.Computer.FileSystem.CreateDirectory(Dirstr & "List")
         End If
-        If My.Computer.FileSystem.FileExists(My.Settings.MovieFiles) Then OpenList(My.Settings.MovieFiles)
+        If My.Computer.FileSystem.FileExists(My.Settings.MovieFiles) Then OpenList(My.Settings.MovieFiles) Else BtSl.Tag = Dirstr & "List\" & BtSl.Text & ".lst"
         Me.AddOwnedForm(BF(0))
         Me.AddOwnedForm(BF(1))
         Picbk.AllowDrop = True

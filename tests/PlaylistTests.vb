@@ -114,11 +114,19 @@ Public Class PlaylistTests
 
     <Fact>
     Public Sub ListIsSavedAtCloseAndReopenedAtStart()
-        Answer = "收尾"
-        Ui(Sub() Main.TListNew.PerformClick())
+        File.Delete(Dirstr & "List/播放列表.lst")
+        Ui(Sub()
+               ' A first start: no saved list, and the designer's list, named and with no file.
+               Settings.MovieFiles = ""
+               Main.BtSl.Text = "播放列表"
+               Main.BtSl.Tag = Nothing
+               Raise(Main, "OnLoad", EventArgs.Empty)
+               Main.TStart.Enabled = False
+           End Sub)
         Add(Png, Wav)
         Ui(Sub() Raise(Main, "OnFormClosing", New FormClosingEventArgs(CloseReason.UserClosing, False)))
-        Assert.Equal(Dirstr & "List\收尾.lst", Settings.MovieFiles)
+        Assert.Equal(Dirstr & "List\播放列表.lst", Settings.MovieFiles)
+        Assert.Equal("#" & Png & "^#" & Wav & "^", File.ReadAllText(Dirstr & "List/播放列表.lst"))
         Ui(Sub()
                Main.TListClean.PerformClick()
                Raise(Main, "OnLoad", EventArgs.Empty)

@@ -44,7 +44,7 @@ Public Class SiteTests
         Assert.True(Ui(Function() f.PanShow.Visible) Or Said.Any(Function(s) s.Contains("连接IE浏览器时出错")))
         Ui(Sub() f.PanShow.Visible = True)
         Ui(Sub()
-               f.TxCode.Text = CStr(12345678 + Brnd + 1)
+               f.TxCode.Text = "1"
                f.BtReg.PerformClick()
            End Sub)
         Assert.Contains(Said, Function(s) s.Contains("注册码不正确"))
