@@ -20,6 +20,10 @@ Public Class DDownSetup
 System.ComponentModel.AsyncCompletedEventArgs) Handles myWebclient.DownloadFileCompleted
         If e.Cancelled Then
             Close()
+        ElseIf e.Error IsNot Nothing Then
+            Tdown.Enabled = False
+            BtCancelorSetup.Text = "关闭"
+            Lbdown.Text = "下载失败：" & e.Error.Message
         Else
             BtCancelorSetup.Text = "关闭"
             BtSetup.Enabled = True
@@ -28,7 +32,7 @@ System.ComponentModel.AsyncCompletedEventArgs) Handles myWebclient.DownloadFileC
 
     Private Sub myWebclient_DownloadProgressChanged(ByVal sender As Object, ByVal e As _
 System.Net.DownloadProgressChangedEventArgs) Handles myWebclient.DownloadProgressChanged
-        ProgressBar1.Maximum = e.TotalBytesToReceive
+        ProgressBar1.Maximum = Math.Max(e.TotalBytesToReceive, e.BytesReceived)
         ProgressBar1.Value = e.BytesReceived
 
         ReceiveBytes = e.BytesReceived
@@ -47,6 +51,7 @@ System.Net.DownloadProgressChangedEventArgs) Handles myWebclient.DownloadProgres
 
     Private Sub Ddownfile_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Tdown.Enabled = False
+        myWebclient.CancelAsync()
     End Sub
 
 

@@ -67,7 +67,7 @@ Partial Public Class Fmain
 
 
                     If ExBk.Visible Then
-                        Mbl.BexF(BCur).Size = New Point(ExBk.Width * Me.ChangeN * Me.ChangePoint, ExBk.Height * Me.ChangeN * Me.ChangePoint)
+                        Mbl.BexF(BCur).Size = ExBk.Size
                         Mbl.BexF(BCur).Location = ExBk.Location
                     End If
 
@@ -210,8 +210,11 @@ Partial Public Class Fmain
         ' then.
         If My.Settings.PlayI = e.Index And My.Settings.PlayI >= 0 Then Brc = Color.Red
         If e.Index >= 0 Then
-            e.Graphics.DrawString(sender.Items(e.Index), New Font(Me.Font.Name, 9), New System.Drawing.SolidBrush(Brc), rectf, stf)
+            Using f As New Font(Me.Font.Name, 9), br As New System.Drawing.SolidBrush(Brc)
+                e.Graphics.DrawString(sender.Items(e.Index), f, br, rectf, stf)
+            End Using
         End If
+        stf.Dispose()
     End Sub
 
     Private Sub ListSong_MeasureItem(ByVal sender As Object, ByVal e As System.Windows.Forms.MeasureItemEventArgs) Handles ListSong.MeasureItem
@@ -221,9 +224,9 @@ Partial Public Class Fmain
 
 
     Private Sub ListSong_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs)
-        ' The row comes from Y divided by row height, clamped to the last item; Abs keeps a
+        ' The row comes from Y divided by row height, clamped to the last item; Max keeps a
         ' negative Y at row 0.
-        sender.SelectedIndex = Math.Min(sender.Items.Count - 1, Math.Abs(Int(e.Y / Mbl.BSongHeight)))
+        sender.SelectedIndex = Math.Min(sender.Items.Count - 1, Math.Max(0, Int(e.Y / Mbl.BSongHeight)))
     End Sub
 
     Private Sub ListSong_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ListSong.MouseDown

@@ -70,7 +70,7 @@ Partial Public Class Fmain
       Lbsongname.Text = bsongname
       ' The extension keeps its dot and is lower-cased, then searched for as a substring of the
       ' joined lists.
-      If InStr(ExMovieString & ExMusString, LCase(Mid(bfile, (InStrRev(bfile, "."))))) > 0 Then
+      If InStr(ExMovieString & ExMusString, LCase(Mid(bfile, Math.Max(InStrRev(bfile, "."), 1)))) > 0 Then
         Try
           TAvi.Enabled = False
           BF(BCur).Tag = "mov"
@@ -137,7 +137,7 @@ Partial Public Class Fmain
         Else
           If My.Computer.FileSystem.FileExists(My.Settings.BkFileJpg) Then TBkFile.Image = Ximage(Image.FromFile(My.Settings.BkFileJpg))
         End If
-      ElseIf InStr(ExPicString, LCase(Mid(bfile, (InStrRev(bfile, "."))))) > 0 Then
+      ElseIf InStr(ExPicString, LCase(Mid(bfile, Math.Max(InStrRev(bfile, "."), 1)))) > 0 Then
         Dim PicFF As Image
         Dim bfg As Single
         Try
@@ -249,7 +249,7 @@ Partial Public Class Fmain
       If Not TplayProgress.Enabled Then PplayProgress.Left = Math.Min((Pwmp.Width - PplayProgress.Width) * (BVp(BCur).GetPlayTime / (BVp(BCur).Duration + 10)), Pwmp.Width - PplayProgress.Width)
       Dim ts As Integer = BVp(BCur).GetPlayTime / 100
       If Not BtbmovieTrue Then Lbmovetime.Text = ts \ 600 & ":" & (ts Mod 600) \ 10 & "." & Int(ts Mod 10)
-      If ts > BVp(BCur).Duration - 100 And BVp(BCur).Duration > 0 Then
+      If BVp(BCur).GetPlayTime > BVp(BCur).Duration - 100 And BVp(BCur).Duration > 0 Then
         CallTavi()
 
       End If

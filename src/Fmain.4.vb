@@ -42,7 +42,7 @@ Partial Public Class Fmain
                 If BVp(BCur).GetState = 3 Or BVp(BCur).GetState = 4 Then
                     ' The marker row y is index * BSongHeight + ListSong.Top + 1. Index 2, height
                     ' 20 and top 30 give 71.
-                    Pplay.Location = New Point(2, ListSong.SelectedIndex * BSongHeight + ListSong.Top + 1)
+                    Pplay.Location = New Point(2, My.Settings.PlayI * BSongHeight + ListSong.Top + 1)
 
                 End If
             End If
@@ -83,7 +83,7 @@ Partial Public Class Fmain
                     My.Settings.Save()
                 End If
                 If BVp(BCur).GetState = 3 Or BVp(BCur).GetState = 4 Then
-                    Pplay.Location = New Point(2, ListSong.SelectedIndex * BSongHeight + ListSong.Top + 1)
+                    Pplay.Location = New Point(2, My.Settings.PlayI * BSongHeight + ListSong.Top + 1)
 
                 End If
             End If

@@ -149,6 +149,7 @@ Partial Public Class Fmain
                 ' BF windows are placed in screen coordinates, so the centring offset starts from
                 ' Picbk's screen position.
                 BF(BCur).Location = New System.Drawing.Point(Me.PointToScreen(Picbk.Location).X + (Picbk.Width - BF(BCur).Width) / 2, Me.PointToScreen(Picbk.Location).Y + (Picbk.Height - BF(BCur).Height) / 2)
+                picImage.Dispose()
             End If
         End If
     End Sub
@@ -177,7 +178,7 @@ Partial Public Class Fmain
             Loop
             ' The extension includes the dot and is lowercased before being searched for in the
             ' extension lists.
-            iExt = LCase(Mid(OpenPic.FileName, InStrRev(OpenPic.FileName, ".")))
+            iExt = LCase(Mid(OpenPic.FileName, Math.Max(InStrRev(OpenPic.FileName, "."), 1)))
             If InStr(ExMovieString & ExPicString, iExt) > 0 Then
                 DoBkfile(OpenPic.FileName, iExt)
             Else
@@ -192,7 +193,7 @@ Partial Public Class Fmain
             dragdropfile = e.Data.GetData(DataFormats.FileDrop)
             ' Only the first dropped file with a supported extension is used.
             For i As Integer = 0 To dragdropfile.Length - 1
-                iext = LCase(Mid(dragdropfile(i), InStrRev(dragdropfile(i), ".")))
+                iext = LCase(Mid(dragdropfile(i), Math.Max(InStrRev(dragdropfile(i), "."), 1)))
                 If InStr(ExMovieString & ExPicString, iext) > 0 Then
                     DoBkfile(dragdropfile(i), iext)
                     Exit For
@@ -254,6 +255,7 @@ Partial Public Class Fmain
         ' PicbkfileBox must be showing and uncovered when this timer fires. The capture runs
         ' before Stop so the rendered frame is still in the box.
         baGR.CopyFromScreen(Me.PointToScreen(PanRightBox.Location).X + GroupEnd.Left + PicbkfileBox.Left, Me.PointToScreen(GroupEnd.Location).Y + PicbkfileBox.Top, 0, 0, s)
+        baGR.Dispose()
         BVp(Val(TBkimage.Tag)).Stop()
         PicbkfileBox.BackgroundImage = baBMP
         TBkFile.Image = baBMP
@@ -306,17 +308,17 @@ Partial Public Class Fmain
             For ibvno = 0 To 1
                 If BF(ibvno).Tag = "pic" Then  '照片窗口 
                     If My.Settings.cb照片样式 = "拉伸" Then
-                        BF(BCur).Size = Picbk.Size
-                    ElseIf Picbk.Width / Picbk.Height > BF(BCur).Width / BF(BCur).Height Then
-                        BF(BCur).Size = New Point(BF(BCur).Width * Picbk.Height / BF(BCur).Height, Picbk.Height)
+                        BF(ibvno).Size = Picbk.Size
+                    ElseIf Picbk.Width / Picbk.Height > BF(ibvno).Width / BF(ibvno).Height Then
+                        BF(ibvno).Size = New Point(BF(ibvno).Width * Picbk.Height / BF(ibvno).Height, Picbk.Height)
                     Else
-                        BF(BCur).Size = New Point(Picbk.Width, BF(BCur).Height * Picbk.Width / BF(BCur).Width)
+                        BF(ibvno).Size = New Point(Picbk.Width, BF(ibvno).Height * Picbk.Width / BF(ibvno).Width)
                     End If
-                    BF(BCur).Location = New System.Drawing.Point(Me.PointToScreen(Picbk.Location).X + (Picbk.Width - BF(BCur).Width) / 2, Me.PointToScreen(Picbk.Location).Y + (Picbk.Height - BF(BCur).Height) / 2)
-                    BF(BCur).BackgroundImageLayout = ImageLayout.Stretch
+                    BF(ibvno).Location = New System.Drawing.Point(Me.PointToScreen(Picbk.Location).X + (Picbk.Width - BF(ibvno).Width) / 2, Me.PointToScreen(Picbk.Location).Y + (Picbk.Height - BF(ibvno).Height) / 2)
+                    BF(ibvno).BackgroundImageLayout = ImageLayout.Stretch
                 Else '视频窗口
                     BF(ibvno).Size = Picbk.Size
-                    BVp(BCur).SetRatio(Picbk.Width & ":" & Picbk.Height)
+                    BVp(ibvno).SetRatio(Picbk.Width & ":" & Picbk.Height)
                     If ibvno = BCur And TAvi.Enabled Then
                         ' Only for states 3 and 4 is the current clip reopened and moved back to
                         ' its saved play time. A state of 4 is restored by pausing again.

@@ -28,12 +28,13 @@ Friend Module App
         Dim until As Date = Date.Now.AddSeconds(30)
         Do While Main Is Nothing And Date.Now < until
             Thread.Sleep(100)
-            If Application.OpenForms.Count > 0 Then Main = TryCast(Application.OpenForms(0), Fmain)
+            Main = Application.OpenForms.OfType(Of Fmain).FirstOrDefault
         Loop
-        Do While (Not Main.IsHandleCreated Or Not Loaded OrElse Main.TStart.Enabled) And Date.Now < until
+        ' Mbl is read on the UI thread only, so that its forms are made there, as in the program.
+        Do While (Not Main.IsHandleCreated OrElse Not Ui(Function() Loaded And Not Main.TStart.Enabled)) And Date.Now < until
             Thread.Sleep(100)
         Loop
-        If Not Loaded Then Throw New Exception("not started: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(f) f.GetType.Name & " " & f.Text)))
+        If Not Ui(Function() Loaded) Then Throw New Exception("not started: " & String.Join(", ", Application.OpenForms.Cast(Of Form).Select(Function(f) f.GetType.Name & " " & f.Text)))
     End Sub
 
     ''' <summary>Runs a step on the UI thread and waits for it, answering any box it opens.</summary>

@@ -7,12 +7,17 @@ Public Class SiteTests
     <Fact>
     Public Sub StartOffersTheUpdateStartsItsDownloadAndShowsTheVerseOfTheDay()
         Assert.True(WaitFor(Function() Said.Any(Function(s) s.Contains("发现新版本2.0"))))
-        ' The download itself was tried by hand: WebClient's events do not come back to the UI
-        ' thread of a test host.
         Dim down As DDownSetup = Ui(Function() Application.OpenForms.OfType(Of DDownSetup).First)
         Assert.Equal("http://www.player-site.example/player/setup.exe", down.UrlFile)
+        Assert.True(WaitFor(Function() down.BtSetup.Enabled And down.BtCancelorSetup.Text = "关闭"))
         Assert.True(File.Exists(Dirstr & "temp/setup.exe"))
         Ui(Sub() down.BtCancelorSetup.PerformClick())
+        ' A download that fails offers no install.
+        Dim failed As DDownSetup = Ui(Function() New DDownSetup With {.UrlFile = "http://www.player-site.example/player/missing.exe"})
+        Ui(Sub() failed.Show())
+        Assert.True(WaitFor(Function() failed.BtCancelorSetup.Text = "关闭"))
+        Assert.False(Ui(Function() failed.BtSetup.Enabled))
+        Ui(Sub() failed.Close())
         Dim lines() As String = File.ReadAllLines(Dirstr & "Bbible.txt")
         Assert.Equal(lines(Today.DayOfYear Mod lines.Length), Ui(Function() Main.LbBible.Text))
     End Sub
