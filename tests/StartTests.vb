@@ -2,11 +2,9 @@ Public Class StartTests
     <Fact>
     Public Sub StartMakesFmainWithItsPlayerWindows()
         App.Start()
-        Assert.Equal("FA", Mbl.BF(0).GetType.Name)
-        Assert.Equal("FB", Mbl.BF(1).GetType.Name)
-        Assert.Equal("ExFA", Mbl.BexF(0).GetType.Name)
-        Assert.Equal("exFB", Mbl.BexF(1).GetType.Name)
-        Assert.All(Mbl.BVp.Concat(Mbl.BexVp), Sub(p) Assert.NotNull(p))
+        ' Mbl is read on the UI thread, where the program makes its forms.
+        Assert.Equal("FA FB ExFA exFB", Ui(Function() String.Join(" ", Mbl.BF.Concat(Mbl.BexF).Select(Function(f) f.GetType.Name))))
+        Assert.True(Ui(Function() Mbl.BVp.Concat(Mbl.BexVp).All(Function(p) p IsNot Nothing)))
         Assert.True(App.Main.Visible)
     End Sub
 End Class
