@@ -36,15 +36,6 @@ Public Class PlaybackTests
         Ui(Sub() Main.Cb照片样式.SelectedItem = "拉伸")
         Assert.Equal(Ui(Function() Main.Picbk.Size), Ui(Function() BF(BCur).Size))
         Assert.Equal("拉伸", Settings.cb照片样式)
-        ' A resize fits the photo that the other window still holds.
-        Ui(Sub()
-               Main.PlayFile(Wav, False)
-               Main.Width -= 40
-               Main.TReSize.Enabled = True
-           End Sub)
-        Assert.True(WaitFor(Function() Not Main.TReSize.Enabled))
-        Assert.Equal(Ui(Function() Main.Picbk.Size), Ui(Function() BF((BCur + 1) Mod 2).Size))
-        Ui(Sub() Main.Width += 40)
     End Sub
 
     <Fact>

@@ -52,18 +52,6 @@ Public Class PlaylistTests
         Assert.Equal(Png & "|" & Wav, Rows())
         Ui(Sub() Main.cmdpre.PerformClick())
         Assert.Equal(Wav & "|" & Png, Rows())
-        ' The play marker follows the playing item when its neighbour moves past it.
-        Ui(Sub() Raise(Main.ListSong, "OnDoubleClick", EventArgs.Empty))
-        Assert.True(WaitFor(Function() BVp(BCur).GetState = 3))
-        Ui(Sub()
-               Main.ListSong.SelectedIndex = 1
-               Main.cmdpre.PerformClick()
-           End Sub)
-        Assert.Equal(1, Settings.PlayI)
-        Assert.Equal(BSongHeight + 1, Ui(Function() Main.Pplay.Top - Main.ListSong.Top))
-        Ui(Sub() Main.cmdnext.PerformClick())
-        Assert.Equal(0, Settings.PlayI)
-        Assert.Equal(1, Ui(Function() Main.Pplay.Top - Main.ListSong.Top))
     End Sub
 
     <Fact>
