@@ -49,7 +49,7 @@ System.Net.DownloadProgressChangedEventArgs) Handles myWebclient.DownloadProgres
         End If
     End Sub
 
-    Private Sub Ddownfile_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub DDownSetup_FormClosing(sender As Object, e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Tdown.Enabled = False
         myWebclient.CancelAsync()
     End Sub
@@ -57,7 +57,7 @@ System.Net.DownloadProgressChangedEventArgs) Handles myWebclient.DownloadProgres
 
     Public UrlFile As String
     Dim idfilename As String
-    Private Sub Ddownfile_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+    Private Sub DDownSetup_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         If Not My.Computer.FileSystem.DirectoryExists(Mbl.Dirstr & "temp") Then
             My.Computer.FileSystem.CreateDirectory(Mbl.Dirstr & "temp")
         End If

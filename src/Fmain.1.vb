@@ -55,7 +55,7 @@ Partial Public Class Fmain
     Private Sub TStart_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TStart.Tick
         TStart.Enabled = False
         TReSize_Tick(TReSize, Nothing)
-        Dim tUp As New System.Threading.Thread(AddressOf setA)
+        Dim tUp As New System.Threading.Thread(AddressOf ReadBibleAndUpdate)
         tUp.IsBackground = True
         tUp.Start()
         TUpdata.Enabled = True

@@ -37,7 +37,7 @@ Partial Public Class Fmain
         Mbl.BVp(1) = New VlcPlayer(pluginsDirectory)
         Mbl.BexVp(0) = New VlcPlayer(pluginsDirectory)
         Mbl.BexVp(1) = New VlcPlayer(pluginsDirectory)
-        is_playinig_ = False
+        IsPlaying = False
         ' The render windows' handles are read here, so this has to stay after
         ' InitializeComponent.
         Mbl.BVp(0).SetRenderWindow(FA.Handle)
@@ -154,7 +154,7 @@ Partial Public Class Fmain
     End Sub
 
 
-    Private Sub Fmovie_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
+    Private Sub Fmain_FormClosing(ByVal sender As System.Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Any error while saving is skipped, so closing is never blocked by a failed write.
         On Error Resume Next
         Dim tem As String

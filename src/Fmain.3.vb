@@ -250,15 +250,15 @@ Partial Public Class Fmain
       Dim ts As Integer = BVp(BCur).GetPlayTime / 100
       If Not BtbmovieTrue Then Lbmovetime.Text = ts \ 600 & ":" & (ts Mod 600) \ 10 & "." & Int(ts Mod 10)
       If BVp(BCur).GetPlayTime > BVp(BCur).Duration - 100 And BVp(BCur).Duration > 0 Then
-        CallTavi()
+        AviEnded()
 
       End If
     ElseIf Not BVp(BCur).GetState = 1 And Not BVp(BCur).GetState = 4 Then
-      CallTavi()
+      AviEnded()
     End If
   End Sub
 
-  Private Sub CallTavi()
+  Private Sub AviEnded()
     If My.Settings.Cyc = 1 Or IsBkFile Then
       ' A player still in state 3 is rewound; otherwise the file is loaded again. The mirror
       ' follows the main player's state.

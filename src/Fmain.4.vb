@@ -522,7 +522,7 @@ Partial Public Class Fmain
 
     End Sub
 
-    Private Sub ImageLeft_MMouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImageLeft.MouseLeave, ImageLeft.MouseDown
+    Private Sub ImageLeft_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ImageLeft.MouseLeave, ImageLeft.MouseDown
         ImageLeft.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/LeftDown.png")
     End Sub
 

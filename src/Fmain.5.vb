@@ -30,7 +30,7 @@ Partial Public Class Fmain
     Private Sub ImageStop_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles ImageStop.MouseUp, ImageStop.MouseEnter
         ImageStop.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/StopMove.png")
     End Sub
-    Private Sub ImageStop_MMouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles ImageStop.MouseLeave, ImageStop.MouseDown
+    Private Sub ImageStop_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles ImageStop.MouseLeave, ImageStop.MouseDown
         ImageStop.BackgroundImage = Image.FromFile(Dirstr & "ico/wmp/StopDown.png")
     End Sub
     Private Sub ImagePlay_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles ImagePlay.MouseDown
@@ -247,7 +247,7 @@ Partial Public Class Fmain
         PicBkFile.BorderStyle = 1
     End Sub
     
-    Private Sub Tiamge_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TBkimage.Tick
+    Private Sub TBkimage_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TBkimage.Tick
         Dim s As New Point(PicBkFile.Width - 1, PicBkfile.Height - 1)
         Dim baBMP As Image = New Bitmap(PicBkFile.Width, PicBkfile.Height)
         Dim baGR As Graphics = Graphics.FromImage(baBMP)
@@ -293,7 +293,7 @@ Partial Public Class Fmain
     Private Sub Picbk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Picbk.Click
     End Sub
     Private Sub TReSize_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TReSize.Tick
-        Dim ibvno As Integer, ipos As Single, idur As Single
+        Dim ibvno As Integer, istate As Single, itime As Single
         ' Skipped while minimized, where the client area is empty and the aspect divisions below
         ' would use zero sizes.
         If Me.WindowState <> FormWindowState.Minimized And Loaded Then
@@ -323,12 +323,12 @@ Partial Public Class Fmain
                         ' Only for states 3 and 4 is the current clip reopened and moved back to
                         ' its saved play time. A state of 4 is restored by pausing again.
                         If BVp(BCur).GetState = 3 Or BVp(BCur).GetState = 4 Then
-                            ipos = BVp(BCur).GetState
-                            idur = BVp(BCur).GetPlayTime
+                            istate = BVp(BCur).GetState
+                            itime = BVp(BCur).GetPlayTime
                             BVp(BCur).Stop()
                             BVp(BCur).PlayFile(Bavifile)
-                            BVp(BCur).SetPlayTime(idur)
-                            If ipos = 4 Then BVp(BCur).Pause()
+                            BVp(BCur).SetPlayTime(itime)
+                            If istate = 4 Then BVp(BCur).Pause()
                             Tsound.Enabled = True
                         End If
                     End If

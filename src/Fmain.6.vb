@@ -199,7 +199,7 @@ Partial Public Class Fmain
     End Sub
 
 
-    Public Sub setA()
+    Public Sub ReadBibleAndUpdate()
         On Error Resume Next
         Dim s1 As String
 

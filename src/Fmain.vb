@@ -30,7 +30,7 @@ Partial Public Class Fmain
     ''' Shared, so one value is seen by every Fmain instance rather than each form keeping its own.
     ''' </summary>
     Private Shared iMsg As String
-    Private is_playinig_ As Boolean '播放状态
+    Private IsPlaying As Boolean '播放状态
     Private BtbmovieTrue As Boolean '画中画
     Private IsBkFile As Boolean '底层背景
     ''' <summary>
