@@ -77,7 +77,7 @@ System.Net.DownloadProgressChangedEventArgs) Handles myWebclient.DownloadProgres
     End Sub
     Private Sub BtSetup_Click(sender As System.Object, e As System.EventArgs) Handles BtSetup.Click
         If MsgBox("更新程序，需要先关闭已经运行的程序，是否继续？", MsgBoxStyle.YesNo) = MsgBoxResult.Yes Then
-            Dim s As Process = Process.Start(idfilename)
+            Process.Start(idfilename)
             Fmain.Close()
         End If
     End Sub

@@ -6,16 +6,13 @@ Public Class FB
     ''' </summary>
     Private Sub FB_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles PanCover.DragDrop, MyBase.DragDrop
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
-            Dim Strings As String = ""
             Dim MyFiles() As String
             Dim i As Integer
-            Dim FileName As String
 
             ' 把文件（包括路径）赋给数组
 
             MyFiles = e.Data.GetData(DataFormats.FileDrop)
             For i = 0 To MyFiles.Length - 1
-                FileName = Mid(MyFiles(i), InStrRev(MyFiles(i), "\") + 1)
                 If InStr(ExMovieString & ExMusString & ExPicString, LCase(Microsoft.VisualBasic.Right(MyFiles(i), 3))) > 0 Then
                     Fmain.PlayFile(MyFiles(i), False)
                     Exit Sub

@@ -57,9 +57,9 @@ Partial Public Class Fmain
       ' BCur alternates 0, 1, 0, so each new item goes into the other slot. With fade, the
       ' previous slot stays up while TMoveAdd runs. With instant switch it is hidden below.
       BCur = (BCur + 1) Mod 2
-      ' This is the opacity fraction per step. A cb切换速度 of 0.5 gives 20 / 500 = 0.04, which is 25
-      ' steps from 0 to 1. ChangeN restarts the step count.
-      ChangePoint = 20 / (My.Settings.cb切换速度 * 1000)
+      ' This is the opacity fraction per step. With TMoveAdd's 20 ms, a cb切换速度 of 0.5 gives
+      ' 20 / 500 = 0.04, which is 25 steps from 0 to 1. ChangeN restarts the step count.
+      ChangePoint = TMoveAdd.Interval / (My.Settings.cb切换速度 * 1000)
       ChangeN = 0
       TMoveAdd.Enabled = True
       Dim bsongname As String = ""

@@ -378,7 +378,7 @@ Partial Public Class Fmain
 
     Private Sub TListOpen_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TListOpen.Click
         Dim iStr As String
-        Dim ipos As Integer, iMax As Integer
+        Dim ipos As Integer
         If My.Computer.FileSystem.FileExists(BtSl.Tag) Then OpenPic.FileName = BtSl.Tag
         
         OpenPic.Filter = "播放列表文件|*.lst;"

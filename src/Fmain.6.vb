@@ -11,7 +11,6 @@ Partial Public Class Fmain
     ' 圣经
 
     Private Sub OpenList(ByVal iList As String)
-        Dim i As Integer
         Dim s1 As String
         Dim s2 As String
 
@@ -20,7 +19,6 @@ Partial Public Class Fmain
             s1 = Mid(s1, 1, InStrRev(s1, ".") - 1)
             BtSl.Text = s1
             BtSl.Tag = iList
-            i = Len(iList)
             s1 = System.IO.File.ReadAllText(iList)
             BaviFileNameCount = 0
             ListSong.Items.Clear()
@@ -163,7 +161,6 @@ Partial Public Class Fmain
     End Sub
 
     Private Sub TUpdata_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TUpdata.Tick
-        Dim ex As Exception
         Dim Pj As Integer
         Dim k1() As String
         Dim v1 As Integer
@@ -179,13 +176,13 @@ Partial Public Class Fmain
         If Len(Bbible) > 50 Then
             Try
                 File.WriteAllText(Dirstr + "Bbible.txt", Bbible)
-            Catch ex
+            Catch ex As Exception
             End Try
         End If
         If My.Computer.FileSystem.FileExists(Dirstr + "Bbible.txt") Then
             Pj = 0
             k1 = File.ReadAllLines(Dirstr + "Bbible.txt")
-            For v1 = 0 To File.ReadAllLines(Dirstr + "Bbible.txt").Length - 1
+            For v1 = 0 To k1.Length - 1
                 If Len(k1(v1)) > 4 Then
                     k1(Pj) = k1(v1)
                     Pj += 1
@@ -206,9 +203,7 @@ Partial Public Class Fmain
         Bbible = ReadNet("http://www.player-site.example/player/bible.txt")
 
         If My.Settings.SetShowUpdata Then
-            Dim k2 As Boolean
             Dim ifile As String
-            k2 = False
             BupdataYes = False
             ifile = "PlayerVer.txt"
             On Error Resume Next
@@ -221,7 +216,6 @@ Partial Public Class Fmain
             End If
 
             If Microsoft.VisualBasic.Val(Readmsg(s1, "#VER#")) > Tver + 0.000001 Then
-                k2 = True
                 BupdataMsg = Readmsg(s1, "Msg:")
                 BupdataYes = True
                 BupdataVer = s1
