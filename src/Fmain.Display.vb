@@ -368,15 +368,16 @@ Partial Public Class Fmain
     End Sub
 
     ''' <summary>
-    ''' Seeks once after the thumb moves, then disables itself. The track is Pwmp.Width - 16 long.
+    ''' Seeks once after the thumb moves, then disables itself. The track is Pwmp.Width less the
+    ''' thumb's width long.
     ''' Width 416, left 200 and duration 120 s give 60 s.
     ''' </summary>
     Private Sub TplayProgress_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TplayProgress.Tick
         ' Skips the seek when the player is already within 0.5 s of the thumb position.
-        If Math.Abs(BVp(BCur).GetPlayTime - PplayProgress.Left / (Pwmp.Width - 16) * BVp(BCur).Duration) > 0.5 Then
-            BVp(BCur).SetPlayTime(PplayProgress.Left / (Pwmp.Width - 16) * BVp(BCur).Duration)
+        If Math.Abs(BVp(BCur).GetPlayTime - PplayProgress.Left / (Pwmp.Width - PplayProgress.Width) * BVp(BCur).Duration) > 0.5 Then
+            BVp(BCur).SetPlayTime(PplayProgress.Left / (Pwmp.Width - PplayProgress.Width) * BVp(BCur).Duration)
             If ExBk.Visible Then
-                BexVp(BCur).SetPlayTime(PplayProgress.Left / (Pwmp.Width - 16) * BVp(BCur).Duration)
+                BexVp(BCur).SetPlayTime(PplayProgress.Left / (Pwmp.Width - PplayProgress.Width) * BVp(BCur).Duration)
             End If
         End If
         TplayProgress.Enabled = False
@@ -389,13 +390,13 @@ Partial Public Class Fmain
     Private Sub PplayProgressColor_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PplayProgressColor.MouseClick, PplayProgressColorBak.MouseClick
         If (BVp(BCur).GetState = 3 Or BVp(BCur).GetState = 4) And BVp(BCur).Duration > 0 Then
             ' Subtracting 8 centres the thumb on the click. The lines below clamp it to the range
-            ' 0 to Pwmp.Width - 16.
+            ' 0 to Pwmp.Width - PplayProgress.Width.
             PplayProgress.Left = e.X - 8
             If PplayProgress.Left < 0 Then PplayProgress.Left = 0
-            If PplayProgress.Left > Pwmp.Width - 16 Then PplayProgress.Left = Pwmp.Width - 16
-            BVp(BCur).SetPlayTime(PplayProgress.Left / (Pwmp.Width - 16) * BVp(BCur).Duration)
+            If PplayProgress.Left > Pwmp.Width - PplayProgress.Width Then PplayProgress.Left = Pwmp.Width - PplayProgress.Width
+            BVp(BCur).SetPlayTime(PplayProgress.Left / (Pwmp.Width - PplayProgress.Width) * BVp(BCur).Duration)
             If ExBk.Visible Then
-                BexVp(BCur).SetPlayTime(PplayProgress.Left / (Pwmp.Width - 16) * BVp(BCur).Duration)
+                BexVp(BCur).SetPlayTime(PplayProgress.Left / (Pwmp.Width - PplayProgress.Width) * BVp(BCur).Duration)
             End If
         End If
 

@@ -81,7 +81,7 @@ Partial Public Class Fmain
         ' 0..Pwmp.Width-12.
         PVolumeProgress.Left = e.X - 6
         If PVolumeProgress.Left < 0 Then PVolumeProgress.Left = 0
-        If PVolumeProgress.Left > (Pwmp.Width - 12) Then PVolumeProgress.Left = Pwmp.Width - 12
+        If PVolumeProgress.Left > (Pwmp.Width - PVolumeProgress.Width) Then PVolumeProgress.Left = Pwmp.Width - PVolumeProgress.Width
         ' The tick handler is called directly so the new volume applies at once.
         TimerVolume_Tick(Nothing, Nothing)
     End Sub

@@ -67,14 +67,14 @@ Partial Public Class Fmain
     End Sub
 
     ''' <summary>
-    ''' The seek track runs from 0 to Pwmp.Width - 16 along the top of the play bar; the time and
-    ''' the picture buttons stand at its right.
+    ''' The seek track runs from 0 to Pwmp.Width - PplayProgress.Width along the top of the play
+    ''' bar; the time and the picture buttons stand at its right.
     ''' </summary>
     Private Sub Pwmp_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Pwmp.Resize
         PplayProgressColorBak.SetBounds(0, 4, Pwmp.Width, 3)
         PplayProgressColor.SetBounds(0, 4, PplayProgress.Left + 4, 3)
         PplayProgress.Top = 0
-        PplayProgress.Left = Math.Min(PplayProgress.Left, Pwmp.Width - 16)
+        PplayProgress.Left = Math.Min(PplayProgress.Left, Pwmp.Width - PplayProgress.Width)
         PplayProgressColor.BringToFront()
         PplayProgress.BringToFront()
         PanpicDo.Location = New Point(205, 12)
@@ -88,22 +88,23 @@ Partial Public Class Fmain
     End Sub
 
     ''' <summary>
-    ''' Dragging the seek thumb moves it within 0 to Pwmp.Width - 16, and TplayProgress seeks once.
+    ''' Dragging the seek thumb moves it within 0 to Pwmp.Width - PplayProgress.Width, and
+    ''' TplayProgress seeks once.
     ''' </summary>
     Private Sub PplayProgress_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PplayProgress.MouseMove
         If e.Button = MouseButtons.Left Then
-            PplayProgress.Left = Math.Max(0, Math.Min(PplayProgress.Left + e.X - BDragX, Pwmp.Width - 16))
+            PplayProgress.Left = Math.Max(0, Math.Min(PplayProgress.Left + e.X - BDragX, Pwmp.Width - PplayProgress.Width))
             TplayProgress.Enabled = True
         End If
     End Sub
 
     ''' <summary>
-    ''' Dragging the volume knob moves it within 0 to Pwmp.Width - 12, and TimerVolume sets the
-    ''' volume once.
+    ''' Dragging the volume knob moves it within 0 to Pwmp.Width - PVolumeProgress.Width, and
+    ''' TimerVolume sets the volume once.
     ''' </summary>
     Private Sub PVolumeProgress_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PVolumeProgress.MouseMove
         If e.Button = MouseButtons.Left Then
-            PVolumeProgress.Left = Math.Max(0, Math.Min(PVolumeProgress.Left + e.X - BDragX, Pwmp.Width - 12))
+            PVolumeProgress.Left = Math.Max(0, Math.Min(PVolumeProgress.Left + e.X - BDragX, Pwmp.Width - PVolumeProgress.Width))
             TimerVolume.Enabled = True
         End If
     End Sub
