@@ -52,6 +52,7 @@ Partial Public Class Fmain
             ImageStop_Click(ImageStop, Nothing)
         End If
         ListSong.Items.Clear()
+        VSListSong.Value = 0
         BaviFileNameCount = 0
         Pplay.Visible = False
         BsongChange = True
@@ -91,6 +92,7 @@ Partial Public Class Fmain
             BtSl.Text = s2
             BtSl.Tag = Dirstr + "List\" + s2 + ".lst"
             ListSong.Items.Clear()
+            VSListSong.Value = 0
             BaviFileNameCount = 0
             Pplay.Visible = False
         End If

@@ -85,6 +85,17 @@ Public Class PlaylistTests
         Assert.Equal(2 * BSongHeight + 1, Ui(Function() Main.Pplay.Top))
         Ui(Sub() Main.VSListSong.Value = Main.VSListSong.Maximum)
         Assert.Equal(-Ui(Function() Main.VSListSong.Maximum), Ui(Function() Main.ListSong.Top))
+        ' A list emptied after the scroll starts again at the top, where its new rows show.
+        Answer = "滚动后"
+        For Each emptying As ToolStripItem In {Main.TListNew, Main.TListClean}
+            Add(Enumerable.Repeat(Png, 40).ToArray)
+            Ui(Sub()
+                   Raise(Main.ListSong, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 0, 0, -120))
+                   emptying.PerformClick()
+               End Sub)
+            Add(Png)
+            Assert.Equal(0, Ui(Function() Main.ListSong.Top))
+        Next
     End Sub
 
     <Fact>
